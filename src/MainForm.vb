@@ -1,0 +1,133 @@
+Imports System.Threading
+Imports System.IO.Ports
+Imports System.Management
+
+Public Class MainForm
+    Inherits System.Windows.Forms.Form
+    Dim T1 As Thread
+    Dim error_ctrl As Integer = 0
+    Dim com_port As String
+
+    Private Sub bt_exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_exit.Click
+
+        Me.Close()
+
+
+    End Sub
+
+    Private Sub bt_clean_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_clean.Click
+
+    End Sub
+
+    Private Sub bt_program_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub bt_load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Sub new_Process()
+
+
+
+        edtStatus.Text = "Programming"
+        ' The old port is disposed before a new one is built, so the same port name can be opened
+        ' again below.
+        SerialPort1.Dispose()
+
+        SerialPort1 = New SerialPort()
+
+        SerialPort1.PortName = com_port
+        SerialPort1.BaudRate = 9600
+        SerialPort1.Parity = Parity.None
+        SerialPort1.StopBits = StopBits.Two
+        SerialPort1.DataBits = 8
+        SerialPort1.Handshake = Handshake.XOnXOff
+        SerialPort1.DiscardNull = False
+        SerialPort1.RtsEnable = True
+
+        ' Hooked after each rebuild, because AddHandler attaches only to this new instance.
+        AddHandler SerialPort1.DataReceived, New SerialDataReceivedEventHandler(AddressOf Port_DataReceived)
+        SerialPort1.WriteTimeout = 500
+        ' Opened before the worker starts so Prg_99S40 can write at once; a write blocked longer
+        ' than 500 ms throws TimeoutException.
+        SerialPort1.Open()
+        T1 = New Thread(AddressOf Prg_99S40)
+        ' A background thread does not keep the process alive after the form closes.
+        T1.IsBackground = True
+        T1.Start()
+
+    End Sub
+
+    Private Function file_select() As String
+
+        Return ""
+    End Function
+
+    ' progress bar for programming
+    Private Sub wait_fb(ByVal k)
+
+        If error_ctrl = 0 Then
+
+
+            ' Called from the worker thread, so controls are updated through Invoke. The status
+            ' shows the first k characters, e.g. k = 5 gives "Progr".
+            edtStatus.Invoke(New Action(Sub() edtStatus.Text = Mid("Programming" & k, 1, k)))
+
+
+            ' k must lie within the bar's range, 0 to 100 by default, or setting Value throws.
+            ProgressBar1.Invoke(New Action(Sub() ProgressBar1.Value = k))
+
+        Else
+            edtStatus.Invoke(New Action(Sub() edtStatus.Text = "Programming Failed"))
+            ProgressBar1.Invoke(New Action(Sub() ProgressBar1.Value = 0))
+
+
+        End If
+
+    End Sub
+
+    Private Function relax_val(ByVal str As String) As String
+        Return ""
+    End Function
+
+    Private Function store_totext(ByVal aByteArrayToStore() As Byte, ByVal aByteCount As Integer) As String
+        Return ""
+    End Function
+
+    Private Sub get_max_size(ByVal pre_size As Integer, ByVal present_size As Integer)
+    End Sub
+    Private Sub get_curdir(ByVal cur_path As String)
+
+    End Sub
+
+    Private Sub PasswordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+    End Sub
+
+    Private Function Convert_truncate(ByVal str1 As String) As String
+        Return ""
+    End Function
+    Private Sub update_hexedit(ByVal st1 As String, ByVal st2 As String)
+
+
+    End Sub
+    Private Sub str_convbin(ByVal str As String, ByVal cntr As String)
+
+
+    End Sub
+    Private Sub btn_encrypt_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_encrypt.Click
+
+    End Sub
+
+    Private Function store_totext1(ByVal str As String) As String
+        Return ""
+    End Function
+
+
+
+    Private Sub btn_decrypt_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_decrypt.Click
+
+    End Sub
+End Class
