@@ -225,13 +225,13 @@ Partial Class MainForm
         'OpenFileDialog1
         '
         Me.OpenFileDialog1.DefaultExt = "fss"
-        Me.OpenFileDialog1.Filter = "fss files (*.fss)|*.fss|hex files (*.hex)|*.hex|All files (*.*)|*.*|"
+        Me.OpenFileDialog1.Filter = "fss files (*.fss)|*.fss|hex files (*.hex)|*.hex|All files (*.*)|*.*"
         Me.OpenFileDialog1.InitialDirectory = "c:\"
         Me.OpenFileDialog1.Title = "Load the ISP/Programming File"
         '
         'SaveFileDialog1
         '
-        Me.SaveFileDialog1.Filter = "fss files (*.fss)|*.fss|hex files (*.hex)|*.hex|All files (*.*)|*.*|"
+        Me.SaveFileDialog1.Filter = "fss files (*.fss)|*.fss|hex files (*.hex)|*.hex|All files (*.*)|*.*"
         '
         'bt_decrypt
         '

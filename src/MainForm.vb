@@ -7,6 +7,7 @@ Public Class MainForm
     Dim T1 As Thread
     Dim error_ctrl As Integer = 0
     Dim com_port As String
+    Dim hex_lines() As String
 
     Private Sub bt_exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_exit.Click
 
@@ -17,13 +18,39 @@ Public Class MainForm
 
     Private Sub bt_clean_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_clean.Click
 
+        hex_lines = Nothing
+        edtStatus.Text = ""
+        ProgressBar1.Value = 0
+        edtReleaseDate.Text = ""
+        error_ctrl = 0
+
     End Sub
 
-    Private Sub bt_program_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bt_program_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_program.Click
+
+        If hex_lines Is Nothing Then
+            edtStatus.Text = "Load a file first"
+            Exit Sub
+        End If
+        com_port = cBxPort.Text
+        error_ctrl = 0
+        Try
+            new_Process()
+        Catch ex As Exception
+            ' The port cannot be opened.
+            error_ctrl = 1
+            wait_fb(0)
+        End Try
 
     End Sub
 
-    Private Sub bt_load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub bt_load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_load.Click
+
+        Dim file_name As String = file_select()
+        If file_name = "" Then Exit Sub
+        hex_lines = File.ReadAllText(file_name).Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
+        edtReleaseDate.Text = File.GetLastWriteTime(file_name).ToShortDateString()
+        edtStatus.Text = "Loaded " & Path.GetFileName(file_name)
 
     End Sub
 
@@ -60,9 +87,41 @@ Public Class MainForm
 
     End Sub
 
+    ' Writes the loaded records to the card one line at a time, until the card refuses one or a
+    ' write times out.
+    Private Sub Prg_99S40()
+
+        Try
+            For i As Integer = 0 To hex_lines.Length - 1
+                If error_ctrl <> 0 Then Exit For
+                SerialPort1.WriteLine(hex_lines(i))
+                ' The card stores the record before it takes the next; its slow clock needs longer.
+                Thread.Sleep(If(chkBx6Mhz.Checked, 150, 50))
+                wait_fb((i + 1) * 100 \ hex_lines.Length)
+            Next
+        Catch ex As TimeoutException
+            error_ctrl = 1
+            wait_fb(0)
+        End Try
+        SerialPort1.Close()
+
+    End Sub
+
+    ' The card answers each record with ACK (Chr(6)) when it accepts it and NAK (Chr(21)) when it
+    ' refuses it.
+    Private Sub Port_DataReceived(ByVal sender As Object, ByVal e As SerialDataReceivedEventArgs)
+
+        Dim answer(SerialPort1.BytesToRead - 1) As Byte
+        Dim count As Integer = SerialPort1.Read(answer, 0, answer.Length)
+        If store_totext(answer, count).Contains(Chr(21)) Then error_ctrl = 1
+
+    End Sub
+
     Private Function file_select() As String
 
-        Return ""
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Return ""
+        get_curdir(OpenFileDialog1.FileName)
+        Return OpenFileDialog1.FileName
     End Function
 
     ' progress bar for programming
@@ -93,12 +152,15 @@ Public Class MainForm
     End Function
 
     Private Function store_totext(ByVal aByteArrayToStore() As Byte, ByVal aByteCount As Integer) As String
-        Return ""
+        Return System.Text.Encoding.ASCII.GetString(aByteArrayToStore, 0, aByteCount)
     End Function
 
     Private Sub get_max_size(ByVal pre_size As Integer, ByVal present_size As Integer)
     End Sub
     Private Sub get_curdir(ByVal cur_path As String)
+
+        OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(cur_path)
+        SaveFileDialog1.InitialDirectory = OpenFileDialog1.InitialDirectory
 
     End Sub
 
