@@ -8,6 +8,7 @@ Public Class MainForm
     Dim error_ctrl As Integer = 0
     Dim com_port As String
     Dim hex_lines() As String
+    Dim pin As String = ""
 
     Private Sub bt_exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_exit.Click
 
@@ -48,7 +49,13 @@ Public Class MainForm
 
         Dim file_name As String = file_select()
         If file_name = "" Then Exit Sub
-        hex_lines = File.ReadAllText(file_name).Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
+        Dim data() As Byte = File.ReadAllBytes(file_name)
+        If Path.GetExtension(file_name).ToLower() = ".fss" Then
+            If Not pin_set() Then Exit Sub
+            data = fss_crypt(data, False)
+            If data Is Nothing Then Exit Sub
+        End If
+        hex_lines = Encoding.ASCII.GetString(data).Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
         edtReleaseDate.Text = File.GetLastWriteTime(file_name).ToShortDateString()
         edtStatus.Text = "Loaded " & Path.GetFileName(file_name)
 
@@ -152,7 +159,7 @@ Public Class MainForm
     End Function
 
     Private Function store_totext(ByVal aByteArrayToStore() As Byte, ByVal aByteCount As Integer) As String
-        Return System.Text.Encoding.ASCII.GetString(aByteArrayToStore, 0, aByteCount)
+        Return Encoding.ASCII.GetString(aByteArrayToStore, 0, aByteCount)
     End Function
 
     Private Sub get_max_size(ByVal pre_size As Integer, ByVal present_size As Integer)
@@ -164,8 +171,40 @@ Public Class MainForm
 
     End Sub
 
-    Private Sub PasswordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PasswordToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordToolStripMenuItem.Click
 
+        pin = InputBox("Enter the Pin", "Pin")
+
+    End Sub
+
+    Private Function pin_set() As Boolean
+        If pin = "" Then edtStatus.Text = "Set the Pin first: right-click, Pin"
+        Return pin <> ""
+    End Function
+
+    ' The .fss cipher: AES keyed by the SHA-256 hash of the Pin. Nothing when the Pin does not open the file.
+    Private Function fss_crypt(ByVal data() As Byte, ByVal encrypt As Boolean) As Byte()
+        Using cipher As Aes = Aes.Create()
+            cipher.Key = SHA256.Create().ComputeHash(Encoding.UTF8.GetBytes(pin))
+            cipher.IV = New Byte(15) {}
+            Try
+                Return If(encrypt, cipher.CreateEncryptor(), cipher.CreateDecryptor()).TransformFinalBlock(data, 0, data.Length)
+            Catch ex As CryptographicException
+                edtStatus.Text = "Wrong Pin: the file could not be decrypted"
+                Return Nothing
+            End Try
+        End Using
+    End Function
+
+    ' Encrypt and Decrypt: the file chosen goes through the cipher and is saved where the user says.
+    Private Sub crypt_file(ByVal encrypt As Boolean)
+        If Not pin_set() Then Exit Sub
+        Dim file_name As String = file_select()
+        If file_name = "" Then Exit Sub
+        Dim data() As Byte = fss_crypt(File.ReadAllBytes(file_name), encrypt)
+        If data Is Nothing OrElse SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        File.WriteAllBytes(SaveFileDialog1.FileName, data)
+        edtStatus.Text = If(encrypt, "Encrypted to ", "Decrypted to ") & Path.GetFileName(SaveFileDialog1.FileName)
     End Sub
 
     Private Function Convert_truncate(ByVal str1 As String) As String
@@ -181,6 +220,8 @@ Public Class MainForm
     End Sub
     Private Sub btn_encrypt_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_encrypt.Click
 
+        crypt_file(True)
+
     End Sub
 
     Private Function store_totext1(ByVal str As String) As String
@@ -190,6 +231,8 @@ Public Class MainForm
 
 
     Private Sub btn_decrypt_click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_decrypt.Click
+
+        crypt_file(False)
 
     End Sub
 End Class
