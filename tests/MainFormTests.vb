@@ -1,40 +1,62 @@
 ' The jobs of MainForm, clicked as a user clicks them; the card is the stand-in in stubs/.
 Public Class MainFormTests
 
-    Private Shared ReadOnly Good() As String = {":10000000000102030405060708090A0B0C0D0E0F78", ":04002800AABBCCDDC6", ":00000001FF"}
+    Private Shared ReadOnly Good() As String = {":10000000000102030405060708090A0B0C0D0E0F78", ":04001400AABBCCDDDA", ":00000001FF"}
+    ' The card's memory after Good: its bytes at their addresses, the gap between them 0xFF.
+    Private Shared ReadOnly GoodMemory() As Byte = {0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, &HFF, &HFF, &HFF, &HFF, &HAA, &HBB, &HCC, &HDD}
     Private ReadOnly form As New MainForm()
 
     Public Sub New()
         form.Show()
     End Sub
 
-    ' Writes the records to a new file and answers the next dialog with it.
     Private Shared Function HexFile(ByVal records() As String) As String
         Dim name As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".hex")
         File.WriteAllText(name, String.Join(vbCrLf, records) & vbCrLf)
         Return name
     End Function
 
-    ' Presets the dialog's file name and clicks its Open or Save button once it shows.
-    Private Shared Sub Answer(ByVal dialog As FileDialog, ByVal file_name As String)
-        dialog.FileName = file_name
+    ' Clicks OK, Open or Save on each of the next count dialogs as it shows: a file dialog takes its
+    ' preset FileName, the InputBox the text.
+    Private Shared Function Answer(ByVal count As Integer, Optional ByVal text As String = Nothing) As Timer
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If f.Modal AndAlso f.AcceptButton IsNot Nothing Then
-                                           timer.Stop()
+                                       If f.Visible AndAlso f.Modal AndAlso f.AcceptButton IsNot Nothing Then
+                                           If text IsNot Nothing Then f.Controls.OfType(Of TextBox)().First().Text = text
+                                           count -= 1
+                                           If count = 0 Then timer.Stop()
                                            f.AcceptButton.PerformClick()
                                            Exit For
                                        End If
                                    Next
                                End Sub
         timer.Start()
+        Return timer
+    End Function
+
+    Private Sub SetPin(ByVal pin As String)
+        Using Answer(1, pin)
+            form.PasswordToolStripMenuItem.PerformClick()
+        End Using
     End Sub
 
     Private Sub LoadFile(ByVal file_name As String)
-        Answer(form.OpenFileDialog1, file_name)
-        form.bt_load.PerformClick()
+        form.OpenFileDialog1.FileName = file_name
+        Using Answer(1)
+            form.bt_load.PerformClick()
+        End Using
     End Sub
+
+    ' Encrypt or Decrypt from_name into to_name.
+    Private Function Crypt(ByVal button As Button, ByVal from_name As String, ByVal to_name As String) As String
+        form.OpenFileDialog1.FileName = from_name
+        form.SaveFileDialog1.FileName = to_name
+        Using Answer(2)
+            button.PerformClick()
+        End Using
+        Return to_name
+    End Function
 
     ' Clicks Program on the port and waits for the worker to end.
     Private Function Program(ByVal port As String) As Byte()
@@ -74,17 +96,13 @@ Public Class MainFormTests
     <Fact>
     Public Sub Program_WritesTheRecordsIntoTheCard()
         LoadFile(HexFile(Good))
-        Dim memory() As Byte = Program("TestGood")
+        Assert.Equal(GoodMemory, Program("TestGood"))
         Assert.Equal("Programming100", form.edtStatus.Text)
-        Dim expected As New List(Of Byte)({0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15})
-        expected.AddRange(Enumerable.Repeat(CByte(&HFF), 24))
-        expected.AddRange({&HAA, &HBB, &HCC, &HDD})
-        Assert.Equal(expected.ToArray(), memory)
     End Sub
 
     <Fact>
     Public Sub Program_StopsAtARefusedRecord()
-        LoadFile(HexFile({Good(0), ":04002800AABBCCDD00", ":10001000101112131415161718191A1B1C1D1E1F68"}))
+        LoadFile(HexFile({Good(0), ":04001400AABBCCDD00", ":10001000101112131415161718191A1B1C1D1E1F68"}))
         Dim memory() As Byte = Program("TestRefused")
         Assert.Equal("Programming Failed", form.edtStatus.Text)
         Assert.Equal(0, form.ProgressBar1.Value)
@@ -108,6 +126,58 @@ Public Class MainFormTests
         Assert.Equal("", form.edtStatus.Text)
         Assert.Equal(0, form.ProgressBar1.Value)
         Assert.Equal("", form.edtReleaseDate.Text)
+        form.bt_program.PerformClick()
+        Assert.Equal("Load a file first", form.edtStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub Encrypt_ThenDecryptWithThePin_GivesTheHexBack()
+        SetPin("1234")
+        Dim hex As String = HexFile(Good)
+        Dim fss As String = Crypt(form.bt_encrypt, hex, hex & ".fss")
+        Assert.DoesNotContain(Good(0), File.ReadAllText(fss))
+        Assert.Equal(File.ReadAllBytes(hex), File.ReadAllBytes(Crypt(form.bt_decrypt, fss, hex & ".back")))
+    End Sub
+
+    <Fact>
+    Public Sub Decrypt_WithAWrongPin_WritesNoFile()
+        SetPin("1234")
+        Dim hex As String = HexFile(Good)
+        Crypt(form.bt_encrypt, hex, hex & ".fss")
+        SetPin("9999")
+        Crypt(form.bt_decrypt, hex & ".fss", hex & ".back")
+        Assert.Equal("Wrong Pin: the file could not be decrypted", form.edtStatus.Text)
+        Assert.False(File.Exists(hex & ".back"))
+    End Sub
+
+    <Fact>
+    Public Sub Encrypt_WithAnEmptyPin_OpensNoDialog()
+        SetPin("")
+        Dim hex As String = HexFile(Good)
+        Crypt(form.bt_encrypt, hex, hex & ".fss")
+        Assert.Equal("Set the Pin first: right-click, Pin", form.edtStatus.Text)
+        Assert.False(File.Exists(hex & ".fss"))
+    End Sub
+
+    <Fact>
+    Public Sub Load_OfAnFss_ProgramsTheCardAsItsHex()
+        SetPin("1234")
+        Dim hex As String = HexFile(Good)
+        LoadFile(Crypt(form.bt_encrypt, hex, hex & ".fss"))
+        Assert.Equal(GoodMemory, Program("TestFss"))
+    End Sub
+
+    <Fact>
+    Public Sub Load_OfAnFssWithNoPinOrAWrongOne_LoadsNothing()
+        SetPin("1234")
+        Dim hex As String = HexFile(Good)
+        Dim fss As String = Crypt(form.bt_encrypt, hex, hex & ".fss")
+        SetPin("")
+        LoadFile(fss)
+        Assert.Equal("Set the Pin first: right-click, Pin", form.edtStatus.Text)
+        SetPin("9999")
+        LoadFile(fss)
+        Assert.Equal("Wrong Pin: the file could not be decrypted", form.edtStatus.Text)
         form.bt_program.PerformClick()
         Assert.Equal("Load a file first", form.edtStatus.Text)
     End Sub
