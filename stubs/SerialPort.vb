@@ -80,7 +80,7 @@ Namespace Global.System.IO.Ports
             SyncLock answers
                 answers.Enqueue(If(ok, CByte(6), CByte(21)))
             End SyncLock
-            ThreadPool.QueueUserWorkItem(Sub(state) RaiseEvent DataReceived(Me, Nothing))
+            Call New Thread(Sub() RaiseEvent DataReceived(Me, Nothing)).Start()
         End Sub
 
         Public ReadOnly Property BytesToRead As Integer
