@@ -58,12 +58,12 @@ Public Class MainFormTests
         Return to_name
     End Function
 
-    ' Clicks Program on the port and waits for the worker to end.
+    ' Clicks Program on the port and waits for the worker's last status and bar.
     Private Function Program(ByVal port As String) As Byte()
         form.cBxPort.Text = port
         form.bt_program.PerformClick()
         Dim until As Date = Now.AddSeconds(10)
-        While form.ProgressBar1.Value < 100 AndAlso form.edtStatus.Text <> "Programming Failed" AndAlso Now < until
+        While form.ProgressBar1.Value < 100 AndAlso Not (form.edtStatus.Text = "Programming Failed" AndAlso form.ProgressBar1.Value = 0) AndAlso Now < until
             Application.DoEvents()
         End While
         Return File.ReadAllBytes(Path.GetTempPath() & port & ".bin")
