@@ -58,6 +58,13 @@ Public Class MainFormTests
         Return to_name
     End Function
 
+    ' A .fss of Good, written by Encrypt with Pin 1234.
+    Private Function EncryptedGood() As String
+        SetPin("1234")
+        Dim hex As String = HexFile(Good)
+        Return Crypt(form.bt_encrypt, hex, hex & ".fss")
+    End Function
+
     ' Clicks Program on the port and waits for the worker's last status and bar.
     Private Function Program(ByVal port As String) As Byte()
         form.cBxPort.Text = port
@@ -141,13 +148,11 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub Decrypt_WithAWrongPin_WritesNoFile()
-        SetPin("1234")
-        Dim hex As String = HexFile(Good)
-        Crypt(form.bt_encrypt, hex, hex & ".fss")
+        Dim fss As String = EncryptedGood()
         SetPin("9999")
-        Crypt(form.bt_decrypt, hex & ".fss", hex & ".back")
+        Crypt(form.bt_decrypt, fss, fss & ".back")
         Assert.Equal("Wrong Pin: the file could not be decrypted", form.edtStatus.Text)
-        Assert.False(File.Exists(hex & ".back"))
+        Assert.False(File.Exists(fss & ".back"))
     End Sub
 
     <Fact>
@@ -161,17 +166,13 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub Load_OfAnFss_ProgramsTheCardAsItsHex()
-        SetPin("1234")
-        Dim hex As String = HexFile(Good)
-        LoadFile(Crypt(form.bt_encrypt, hex, hex & ".fss"))
+        LoadFile(EncryptedGood())
         Assert.Equal(GoodMemory, Program("TestFss"))
     End Sub
 
     <Fact>
     Public Sub Load_OfAnFssWithNoPinOrAWrongOne_LoadsNothing()
-        SetPin("1234")
-        Dim hex As String = HexFile(Good)
-        Dim fss As String = Crypt(form.bt_encrypt, hex, hex & ".fss")
+        Dim fss As String = EncryptedGood()
         SetPin("")
         LoadFile(fss)
         Assert.Equal("Set the Pin first: right-click, Pin", form.edtStatus.Text)
