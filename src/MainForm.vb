@@ -4,7 +4,7 @@ Imports System.Management
 
 Public Class MainForm
     Inherits System.Windows.Forms.Form
-    Dim T1 As Thread
+    Dim program_thread As Thread
     Dim error_ctrl As Integer = 0
     Dim com_port As String
     Dim hex_lines() As String
@@ -87,10 +87,10 @@ Public Class MainForm
         ' Opened before the worker starts so Prg_99S40 can write at once; a write blocked longer
         ' than 500 ms throws TimeoutException.
         SerialPort1.Open()
-        T1 = New Thread(AddressOf Prg_99S40)
+        program_thread = New Thread(AddressOf Prg_99S40)
         ' A background thread does not keep the process alive after the form closes.
-        T1.IsBackground = True
-        T1.Start()
+        program_thread.IsBackground = True
+        program_thread.Start()
 
     End Sub
 
