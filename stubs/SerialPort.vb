@@ -6,7 +6,6 @@
 ' ACK (Chr(6)) for a record accepted, NAK (Chr(21)) for one refused.
 Imports System.ComponentModel
 Imports System.Globalization
-Imports System.IO
 Imports System.Threading
 
 Namespace Global.System.IO.Ports
